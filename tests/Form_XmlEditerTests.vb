@@ -1,0 +1,75 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports System.Xml
+Imports Xunit
+
+' Drives the real window under Mono and Xvfb: modal message boxes and the save dialog are forms
+' in Application.OpenForms, answered by a timer that ticks inside their modal loop.
+Public Class Form_XmlEditerTests
+
+    Private Shared Function Opened() As Form_XmlEditer
+        Dim f As New Form_XmlEditer
+        f.Show()
+        Return f
+    End Function
+
+    ' Selects the row as a mouse click does: it alone is selected, and it has the focus.
+    Private Shared Sub ClickRow(f As Form_XmlEditer, index As Integer)
+        f.ListView1.SelectedItems.Clear()
+        f.ListView1.Items(index).Focused = True
+        f.ListView1.Items(index).Selected = True
+    End Sub
+
+    ' Sets a property of the object that the grid shows and raises PropertyValueChanged as the grid does.
+    Private Shared Sub EditInGrid(f As Form_XmlEditer, name As String, value As Object)
+        Dim shown = f.PropertyGrid1.SelectedObject
+        TypeDescriptor.GetProperties(shown)(name).SetValue(shown, value)
+        GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", BindingFlags.NonPublic Or BindingFlags.Instance).
+            Invoke(f.PropertyGrid1, {New PropertyValueChangedEventArgs(Nothing, Nothing)})
+    End Sub
+
+    ' Runs the action; every message box it shows is read ("caption|text") and closed, and the save
+    ' dialog is answered with the file name given and its Save button.
+    Private Shared Function Answering(action As Action, Optional saveAs As String = Nothing) As List(Of String)
+        Dim shown As New List(Of String)
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick,
+                Sub()
+                    For Each m In Application.OpenForms.Cast(Of Form)().Where(Function(o) TypeOf o IsNot Form_XmlEditer AndAlso o.Visible).ToList()
+                        Dim text = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        If text IsNot Nothing Then
+                            shown.Add(m.Text & "|" & CStr(text.GetValue(m)))
+                            m.Close()
+                        Else
+                            shown.Add(m.Text)
+                            m.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = saveAs
+                            CType(m.AcceptButton, Button).PerformClick()
+                        End If
+                    Next
+                End Sub
+            t.Start()
+            action()
+        End Using
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub Start_ShowsEditorWithoutSchemaAndToolbarImages()
+        Dim choice As Object = Nothing, images As Boolean
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   t.Stop()
+                                   Dim shown = Application.OpenForms.OfType(Of Form_XmlEditer)().Single()
+                                   choice = shown.ToolStripLX.SelectedItem
+                                   images = shown.ToolStrip1.Items.OfType(Of ToolStripButton)().All(Function(b) b.Image IsNot Nothing)
+                                   shown.Close()
+                               End Sub
+            t.Start()
+            GetType(Form_XmlEditer).Assembly.EntryPoint.Invoke(Nothing, Nothing)
+        End Using
+        Assert.Equal("不包括架构", choice)
+        Assert.True(images)
+    End Sub
+End Class
