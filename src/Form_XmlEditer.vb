@@ -29,12 +29,14 @@ Public Class Form_XmlEditer
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         Try
             DC.ColumnName = ListView1.FocusedItem.SubItems(1).Text
-            ' Type is set before the default so the default text is converted to that type. A
-            ' missing focused item or a failed conversion is swallowed and the grid keeps its
-            ' previous object.
+            ' The previous row's default is cleared so the new type never has to convert it; type
+            ' is set before the default so the default text is converted to that type. A missing
+            ' focused item is swallowed and the grid keeps its previous object.
+            DC.DefaultValue = DBNull.Value
             DC.DataType = System.Type.GetType(ListView1.FocusedItem.SubItems(2).Text)
             DC.DefaultValue = ListView1.FocusedItem.SubItems(3).Text
             PropertyGrid1.SelectedObject = DC
+            PropertyGrid1.Refresh()
         Catch
         End Try
     End Sub

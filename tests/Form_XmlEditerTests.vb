@@ -72,4 +72,23 @@ Public Class Form_XmlEditerTests
         Assert.Equal("不包括架构", choice)
         Assert.True(images)
     End Sub
+
+    <Fact>
+    Public Sub SelectingRows_ShowsEachRowsOwnFieldAndAnEditKeepsItsType()
+        Using f = Opened()
+            f.ToolStripButton1.PerformClick()
+            f.ToolStripButton1.PerformClick()
+            ClickRow(f, 1)
+            EditInGrid(f, "DefaultValue", "8080")
+            EditInGrid(f, "DataType", GetType(Integer))
+            ClickRow(f, 0)
+            Dim shown = CType(f.PropertyGrid1.SelectedObject, DataColumn)
+            Assert.Equal({"ColumnName0", "System.String", "DefaultValue"}, {shown.ColumnName, shown.DataType.ToString(), shown.DefaultValue})
+            ClickRow(f, 1)
+            shown = CType(f.PropertyGrid1.SelectedObject, DataColumn)
+            Assert.Equal({"ColumnName1", "System.Int32", 8080}, {shown.ColumnName, shown.DataType.ToString(), shown.DefaultValue})
+            EditInGrid(f, "DefaultValue", "9090")
+            Assert.Equal({"ColumnName1", "System.Int32", "9090"}, f.ListView1.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text))
+        End Using
+    End Sub
 End Class
