@@ -31,7 +31,7 @@ Public Class Form_XmlEditer
             DC.ColumnName = ListView1.FocusedItem.SubItems(1).Text
             ' The previous row's default is cleared so the new type never has to convert it; type
             ' is set before the default so the default text is converted to that type. A missing
-            ' focused item is swallowed and the grid keeps its previous object.
+            ' focused item, or a default that the row's own type cannot take, is swallowed.
             DC.DefaultValue = DBNull.Value
             DC.DataType = System.Type.GetType(ListView1.FocusedItem.SubItems(2).Text)
             DC.DefaultValue = ListView1.FocusedItem.SubItems(3).Text
