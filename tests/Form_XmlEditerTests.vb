@@ -91,4 +91,101 @@ Public Class Form_XmlEditerTests
             Assert.Equal({"ColumnName1", "System.Int32", "9090"}, f.ListView1.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text))
         End Using
     End Sub
+
+    Private Shared Function RowTexts(f As Form_XmlEditer, index As Integer) As IEnumerable(Of String)
+        Return f.ListView1.Items(index).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)
+    End Function
+
+    <Fact>
+    Public Sub AddField_AddsNumberedStringRows()
+        Using f = Opened()
+            f.ToolStripButton1.PerformClick()
+            f.ToolStripButton1.PerformClick()
+            Assert.Equal({"1", "ColumnName0", "System.String", "DefaultValue"}, RowTexts(f, 0))
+            Assert.Equal({"2", "ColumnName1", "System.String", "DefaultValue"}, RowTexts(f, 1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditField_WritesTheFocusedRowAndRefusesAnotherRowsName()
+        Using f = Opened()
+            f.ToolStripButton1.PerformClick()
+            f.ToolStripButton1.PerformClick()
+            ClickRow(f, 1)
+            EditInGrid(f, "ColumnName", "Port")
+            EditInGrid(f, "DefaultValue", "8080")
+            EditInGrid(f, "DataType", GetType(Integer))
+            Assert.Equal({"2", "Port", "System.Int32", "8080"}, RowTexts(f, 1))
+            Dim shown = Answering(Sub() EditInGrid(f, "ColumnName", "ColumnName0"))
+            Assert.Equal("列名重名：", shown.Single().Split("|"c)(0))
+            Assert.Equal("Port", RowTexts(f, 1)(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteField_RemovesOnlyTheFocusedRow()
+        Using f = Opened()
+            For I = 1 To 3
+                f.ToolStripButton1.PerformClick()
+            Next
+            ClickRow(f, 1)
+            f.ToolStripButton2.PerformClick()
+            Assert.Equal({"ColumnName0", "ColumnName2"}, f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Save_WithoutRowsOnlyTellsSo()
+        Using f = Opened()
+            Dim shown = Answering(Sub() f.ToolStripButton4.PerformClick())
+            Assert.Equal({"系统提示:|没有可保存的数据项!"}, shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Save_WritesOneElementPerTableWithOrWithoutSchema()
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Try
+            Using f = Opened()
+                f.ToolStripButton1.PerformClick()
+                f.ToolStripButton1.PerformClick()
+                f.ListView1.Items(1).SubItems(2).Text = "System.Int32"
+                f.ListView1.Items(1).SubItems(3).Text = "8080"
+                f.ToolStripTextDTName.Text = "Settings"
+                Answering(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(folder, "plain.xml"))
+                f.ToolStripTextDTName.Text = " "
+                f.ToolStripLX.SelectedIndex = 1
+                Answering(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(folder, "schema.xml"))
+            End Using
+            Dim plain As New XmlDocument, schema As New XmlDocument
+            plain.Load(Path.Combine(folder, "plain.xml"))
+            schema.Load(Path.Combine(folder, "schema.xml"))
+            Dim ns As New XmlNamespaceManager(schema.NameTable)
+            ns.AddNamespace("xs", "http://www.w3.org/2001/XMLSchema")
+            Assert.Equal(1, plain.SelectNodes("//Settings").Count)
+            Assert.Equal({"DefaultValue", "8080"}, plain.SelectNodes("//Settings/*").Cast(Of XmlNode)().Select(Function(n) n.InnerText))
+            Assert.Null(plain.SelectSingleNode("//xs:schema", ns))
+            Assert.Equal("8080", schema.SelectSingleNode("//ElmebexSystemSet/ColumnName1").InnerText)
+            Assert.Equal("xs:string", schema.SelectSingleNode("//xs:element[@name='ColumnName0']/@type", ns).Value)
+            Assert.Equal("xs:int", schema.SelectSingleNode("//xs:element[@name='ColumnName1']/@type", ns).Value)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Help_ExplainsTheGridProperties()
+        Using f = Opened()
+            Dim shown = Answering(Sub() f.ToolStripButton6.PerformClick()).Single()
+            Assert.StartsWith("系统提示:|", shown)
+            Assert.All({"<ColumnName>", "<DataType>", "<DefaultValue>"}, Sub(p) Assert.Contains(p, shown))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Close_ClosesTheWindow()
+        Dim f = Opened()
+        f.ToolStripButton3.PerformClick()
+        Assert.True(f.IsDisposed)
+    End Sub
 End Class
