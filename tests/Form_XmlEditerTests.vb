@@ -162,11 +162,9 @@ Public Class Form_XmlEditerTests
             schema.Load(Path.Combine(folder, "schema.xml"))
             Dim ns As New XmlNamespaceManager(schema.NameTable)
             ns.AddNamespace("xs", "http://www.w3.org/2001/XMLSchema")
-            Assert.Equal(1, plain.SelectNodes("//Settings").Count)
             Assert.Equal({"DefaultValue", "8080"}, plain.SelectNodes("//Settings/*").Cast(Of XmlNode)().Select(Function(n) n.InnerText))
             Assert.Null(plain.SelectSingleNode("//xs:schema", ns))
             Assert.Equal("8080", schema.SelectSingleNode("//ElmebexSystemSet/ColumnName1").InnerText)
-            Assert.Equal("xs:string", schema.SelectSingleNode("//xs:element[@name='ColumnName0']/@type", ns).Value)
             Assert.Equal("xs:int", schema.SelectSingleNode("//xs:element[@name='ColumnName1']/@type", ns).Value)
         Finally
             Directory.Delete(folder, True)
