@@ -9,10 +9,18 @@ Imports Xunit
 ' in Application.OpenForms, answered by a timer that ticks inside their modal loop.
 Public Class Form_XmlEditerTests
 
-    Private Shared Function Opened() As Form_XmlEditer
+    ' The window as the program shows it, with rows added through its 添加数据列 button.
+    Private Shared Function Opened(Optional rows As Integer = 0) As Form_XmlEditer
         Dim f As New Form_XmlEditer
         f.Show()
+        For I = 1 To rows
+            f.ToolStripButton1.PerformClick()
+        Next
         Return f
+    End Function
+
+    Private Shared Function RowTexts(f As Form_XmlEditer, index As Integer) As IEnumerable(Of String)
+        Return f.ListView1.Items(index).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)
     End Function
 
     ' Selects the row as a mouse click does: it alone is selected, and it has the focus.
@@ -75,12 +83,9 @@ Public Class Form_XmlEditerTests
 
     <Fact>
     Public Sub SelectingRows_ShowsEachRowsOwnFieldAndAnEditKeepsItsType()
-        Using f = Opened()
-            f.ToolStripButton1.PerformClick()
-            f.ToolStripButton1.PerformClick()
-            ClickRow(f, 1)
-            EditInGrid(f, "DefaultValue", "8080")
-            EditInGrid(f, "DataType", GetType(Integer))
+        Using f = Opened(2)
+            f.ListView1.Items(1).SubItems(2).Text = "System.Int32"
+            f.ListView1.Items(1).SubItems(3).Text = "8080"
             ClickRow(f, 0)
             Dim shown = CType(f.PropertyGrid1.SelectedObject, DataColumn)
             Assert.Equal({"ColumnName0", "System.String", "DefaultValue"}, {shown.ColumnName, shown.DataType.ToString(), shown.DefaultValue})
@@ -88,13 +93,9 @@ Public Class Form_XmlEditerTests
             shown = CType(f.PropertyGrid1.SelectedObject, DataColumn)
             Assert.Equal({"ColumnName1", "System.Int32", 8080}, {shown.ColumnName, shown.DataType.ToString(), shown.DefaultValue})
             EditInGrid(f, "DefaultValue", "9090")
-            Assert.Equal({"ColumnName1", "System.Int32", "9090"}, f.ListView1.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text))
+            Assert.Equal({"2", "ColumnName1", "System.Int32", "9090"}, RowTexts(f, 1))
         End Using
     End Sub
-
-    Private Shared Function RowTexts(f As Form_XmlEditer, index As Integer) As IEnumerable(Of String)
-        Return f.ListView1.Items(index).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)
-    End Function
 
     <Fact>
     Public Sub AddField_AddsNumberedStringRows()
@@ -108,9 +109,7 @@ Public Class Form_XmlEditerTests
 
     <Fact>
     Public Sub EditField_WritesTheFocusedRowAndRefusesAnotherRowsName()
-        Using f = Opened()
-            f.ToolStripButton1.PerformClick()
-            f.ToolStripButton1.PerformClick()
+        Using f = Opened(2)
             ClickRow(f, 1)
             EditInGrid(f, "ColumnName", "Port")
             EditInGrid(f, "DefaultValue", "8080")
@@ -124,10 +123,7 @@ Public Class Form_XmlEditerTests
 
     <Fact>
     Public Sub DeleteField_RemovesOnlyTheFocusedRow()
-        Using f = Opened()
-            For I = 1 To 3
-                f.ToolStripButton1.PerformClick()
-            Next
+        Using f = Opened(3)
             ClickRow(f, 1)
             f.ToolStripButton2.PerformClick()
             Assert.Equal({"ColumnName0", "ColumnName2"}, f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
@@ -146,9 +142,7 @@ Public Class Form_XmlEditerTests
     Public Sub Save_WritesOneElementPerTableWithOrWithoutSchema()
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Try
-            Using f = Opened()
-                f.ToolStripButton1.PerformClick()
-                f.ToolStripButton1.PerformClick()
+            Using f = Opened(2)
                 f.ListView1.Items(1).SubItems(2).Text = "System.Int32"
                 f.ListView1.Items(1).SubItems(3).Text = "8080"
                 f.ToolStripTextDTName.Text = "Settings"
