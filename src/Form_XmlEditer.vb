@@ -12,19 +12,24 @@ Public Class Form_XmlEditer
     ''' in PropertyGrid1_PropertyValueChanged.
     ''' </summary>
     Dim DC As New DataColumn
+    ''' <summary>
+    ''' Rows added so far, deleted ones included; numbers the next added row.
+    ''' </summary>
+    Dim RowsAdded As Integer
 
     Private Sub Form_XmlEditer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Index 0 is "不包括架构", so files are saved without schema unless the user switches.
         ToolStripLX.SelectedIndex = 0
     End Sub
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        Dim lv As New ListViewItem(CStr(ListView1.Items.Count + 1))
-        ' Count is read before Add, so the suffix is one less than the ID, e.g. ID "3" gets
-        ' "ColumnName2".
-        lv.SubItems.Add("ColumnName" & ListView1.Items.Count)
+        Dim lv As New ListViewItem(CStr(RowsAdded + 1))
+        ' RowsAdded is counted up after Add, so the suffix is one less than the ID, e.g. ID "3" gets
+        ' "ColumnName2"; a deleted row's ID and name are not given again.
+        lv.SubItems.Add("ColumnName" & RowsAdded)
         lv.SubItems.Add("System.String")
         lv.SubItems.Add("DefaultValue")
         ListView1.Items.Add(lv)
+        RowsAdded += 1
     End Sub
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         Try

@@ -98,12 +98,16 @@ Public Class Form_XmlEditerTests
     End Sub
 
     <Fact>
-    Public Sub AddField_AddsNumberedStringRows()
+    Public Sub AddField_AddsNumberedStringRowsAndGivesNoDeletedRowsNumberAgain()
         Using f = Opened()
             f.ToolStripButton1.PerformClick()
             f.ToolStripButton1.PerformClick()
             Assert.Equal({"1", "ColumnName0", "System.String", "DefaultValue"}, RowTexts(f, 0))
             Assert.Equal({"2", "ColumnName1", "System.String", "DefaultValue"}, RowTexts(f, 1))
+            ClickRow(f, 0)
+            f.ToolStripButton2.PerformClick()
+            f.ToolStripButton1.PerformClick()
+            Assert.Equal({"3", "ColumnName2", "System.String", "DefaultValue"}, RowTexts(f, 1))
         End Using
     End Sub
 
