@@ -83,9 +83,10 @@ Public Class Form_XmlEditerTests
 
     <Fact>
     Public Sub SelectingRows_ShowsEachRowsOwnFieldAndAnEditKeepsItsType()
-        Using f = Opened(2)
+        Using f = Opened(3)
             f.ListView1.Items(1).SubItems(2).Text = "System.Int32"
             f.ListView1.Items(1).SubItems(3).Text = "8080"
+            f.ListView1.Items(2).SubItems(2).Text = "System.Data.SqlTypes.SqlString"
             ClickRow(f, 0)
             Dim shown = CType(f.PropertyGrid1.SelectedObject, DataColumn)
             Assert.Equal({"ColumnName0", "System.String", "DefaultValue"}, {shown.ColumnName, shown.DataType.ToString(), shown.DefaultValue})
@@ -94,6 +95,9 @@ Public Class Form_XmlEditerTests
             Assert.Equal({"ColumnName1", "System.Int32", 8080}, {shown.ColumnName, shown.DataType.ToString(), shown.DefaultValue})
             EditInGrid(f, "DefaultValue", "9090")
             Assert.Equal({"2", "ColumnName1", "System.Int32", "9090"}, RowTexts(f, 1))
+            ClickRow(f, 2)
+            shown = CType(f.PropertyGrid1.SelectedObject, DataColumn)
+            Assert.Equal({"ColumnName2", "System.Data.SqlTypes.SqlString"}, {shown.ColumnName, shown.DataType.ToString()})
         End Using
     End Sub
 
@@ -149,6 +153,7 @@ Public Class Form_XmlEditerTests
             Using f = Opened(2)
                 f.ListView1.Items(1).SubItems(2).Text = "System.Int32"
                 f.ListView1.Items(1).SubItems(3).Text = "8080"
+                f.ListView1.Items(0).SubItems(2).Text = "System.Data.SqlTypes.SqlString"
                 f.ToolStripTextDTName.Text = "Settings"
                 Answering(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(folder, "plain.xml"))
                 f.ToolStripTextDTName.Text = " "
@@ -160,10 +165,12 @@ Public Class Form_XmlEditerTests
             schema.Load(Path.Combine(folder, "schema.xml"))
             Dim ns As New XmlNamespaceManager(schema.NameTable)
             ns.AddNamespace("xs", "http://www.w3.org/2001/XMLSchema")
+            ns.AddNamespace("msdata", "urn:schemas-microsoft-com:xml-msdata")
             Assert.Equal({"DefaultValue", "8080"}, plain.SelectNodes("//Settings/*").Cast(Of XmlNode)().Select(Function(n) n.InnerText))
             Assert.Null(plain.SelectSingleNode("//xs:schema", ns))
             Assert.Equal("8080", schema.SelectSingleNode("//ElmebexSystemSet/ColumnName1").InnerText)
             Assert.Equal("xs:int", schema.SelectSingleNode("//xs:element[@name='ColumnName1']/@type", ns).Value)
+            Assert.StartsWith("System.Data.SqlTypes.SqlString", schema.SelectSingleNode("//xs:element[@name='ColumnName0']/@msdata:DataType", ns).Value)
         Finally
             Directory.Delete(folder, True)
         End Try
