@@ -109,6 +109,7 @@ Public Class Form_XmlEditer
                     DataTable1.WriteXml(chooseFilename.FileName, XmlWriteMode.IgnoreSchema)
                 End If
             End If
+            chooseFilename.Dispose()
         Catch
 
             MessageBox.Show("系统在保存ＸＭＬ文件时出现：" & Err.Description, "系统提示：", MessageBoxButtons.OK, MessageBoxIcon.Information)
