@@ -38,14 +38,20 @@ Public Class Form_XmlEditer
             ' is set before the default so the default text is converted to that type. A missing
             ' focused item, or a default that the row's own type cannot take, is swallowed.
             DC.DefaultValue = DBNull.Value
-            ' The grid also offers System.Data's own types (SqlTypes), which Type.GetType does not find.
-            DC.DataType = If(System.Type.GetType(ListView1.FocusedItem.SubItems(2).Text), GetType(DataColumn).Assembly.GetType(ListView1.FocusedItem.SubItems(2).Text))
+            DC.DataType = RowType(ListView1.FocusedItem.SubItems(2).Text)
             DC.DefaultValue = ListView1.FocusedItem.SubItems(3).Text
             PropertyGrid1.SelectedObject = DC
             PropertyGrid1.Refresh()
         Catch
         End Try
     End Sub
+    ''' <summary>
+    ''' The type that a row's type text names. The grid also offers System.Data's own types
+    ''' (SqlTypes), which Type.GetType does not find.
+    ''' </summary>
+    Private Function RowType(ByVal TypeName As String) As System.Type
+        Return If(System.Type.GetType(TypeName), GetType(DataColumn).Assembly.GetType(TypeName))
+    End Function
     Private Sub PropertyGrid1_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles PropertyGrid1.PropertyValueChanged
         Try
             Dim I As Integer
@@ -91,7 +97,7 @@ Public Class Form_XmlEditer
             dr = DataTable1.NewRow()
             Dim I As Integer
             For I = 0 To ListView1.Items.Count - 1
-                Dim DC As New DataColumn(ListView1.Items(I).SubItems(1).Text, If(System.Type.GetType(ListView1.Items(I).SubItems(2).Text), GetType(DataColumn).Assembly.GetType(ListView1.Items(I).SubItems(2).Text)))
+                Dim DC As New DataColumn(ListView1.Items(I).SubItems(1).Text, RowType(ListView1.Items(I).SubItems(2).Text))
                 DataTable1.Columns.Add(DC)
                 dr.Item(I) = ListView1.Items(I).SubItems(3).Text
             Next
