@@ -1,10 +1,7 @@
 Imports System
 Imports System.Data
-Imports System.Type
 Imports System.Windows.Forms
 Imports System.Xml
-Imports System.Data.DataTable
-Imports System.EventArgs
 Imports System.ComponentModel
 Public Class Form_XmlEditer
     ''' <summary>
