@@ -90,8 +90,7 @@ Public Class Form_XmlEditer
             ' The table name becomes the element name in the XML.
             If ToolStripTextDTName.Text.Trim = "" Then ToolStripTextDTName.Text = "ElmebexSystemSet"
             Dim DataTable1 As New DataTable(ToolStripTextDTName.Text)
-            Dim dr As DataRow = Nothing
-            dr = DataTable1.NewRow()
+            Dim dr As DataRow = DataTable1.NewRow()
             Dim I As Integer
             For I = 0 To ListView1.Items.Count - 1
                 Dim DC As New DataColumn(ListView1.Items(I).SubItems(1).Text, RowType(ListView1.Items(I).SubItems(2).Text))
